@@ -80,6 +80,7 @@ Public Class frmConfigPlugin_Jalrimex01
         dat_FiltreDateDu.BoxDate = _oXML_Origine.Date_Debut
 
         txt_Compteur.Value = _oXML_Origine.Compteur
+        txt_dteDernierTraitement.BoxDate = _oXML_Origine.Date_Dernier_Traitement
     End Sub
 
     ''' <summary>
@@ -122,6 +123,9 @@ Public Class frmConfigPlugin_Jalrimex01
         _oXML_Modifie.Prefixe_Fichier = txt_Prefixe.BoxText
         _oXML_Modifie.Extension_Fichier = txt_Extension.BoxText
         _oXML_Modifie.Date_Debut = dat_FiltreDateDu.BoxDate
+        _oXML_Modifie.Compteur = _oXML_Origine.Compteur
+        _oXML_Modifie.Code_Interface = _oXML_Origine.Code_Interface
+        _oXML_Modifie.Date_Dernier_Traitement = _oXML_Origine.Date_Dernier_Traitement
 
         ' Controle de la configuration
         If _oPlugin.Controler_Configuration(_oXML_Modifie) = False Then
