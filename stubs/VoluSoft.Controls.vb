@@ -7,11 +7,37 @@ Namespace VoluSoft.Controls
         LongValue
     End Enum
 
-    ''' <summary>A label, a text box at BoxLeft, and a left and a right image button.</summary>
-    Public Class VSTextBox
+    ''' <summary>A user control with a label on its left.</summary>
+    Public MustInherit Class VSControleEtiquete
         Inherits UserControl
 
-        Private ReadOnly _label As New Label With {.AutoSize = True}
+        Protected ReadOnly _label As New Label With {.AutoSize = True, .Location = New Point(0, 3)}
+
+        Public Property LabelText As String
+            Get
+                Return _label.Text
+            End Get
+            Set(value As String)
+                _label.Text = value
+                PerformLayout()
+            End Set
+        End Property
+
+        Public Property LabelFont As Font
+            Get
+                Return _label.Font
+            End Get
+            Set(value As Font)
+                _label.Font = value
+            End Set
+        End Property
+
+    End Class
+
+    ''' <summary>A label, a text box at BoxLeft, and a left and a right image button.</summary>
+    Public Class VSTextBox
+        Inherits VSControleEtiquete
+
         Private ReadOnly _box As New TextBox
         Private ReadOnly _lbtn As New Button With {.Visible = False}
         Private ReadOnly _rbtn As New Button With {.Visible = False}
@@ -53,24 +79,6 @@ Namespace VoluSoft.Controls
             Set(value As Integer)
                 _boxWidth = value
                 PerformLayout()
-            End Set
-        End Property
-
-        Public Property LabelText As String
-            Get
-                Return _label.Text
-            End Get
-            Set(value As String)
-                _label.Text = value
-            End Set
-        End Property
-
-        Public Property LabelFont As Font
-            Get
-                Return _label.Font
-            End Get
-            Set(value As Font)
-                _label.Font = value
             End Set
         End Property
 
@@ -152,7 +160,6 @@ Namespace VoluSoft.Controls
         Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
             MyBase.OnLayout(e)
             Dim l_hauteur As Integer = Height
-            _label.Location = New Point(0, 3)
             _lbtn.Bounds = New Rectangle(Math.Max(0, _boxLeft - l_hauteur), 0, l_hauteur, l_hauteur)
             Dim l_reste As Integer = Width - _boxLeft - If(_rbtn.Visible, l_hauteur, 0)
             _box.Bounds = New Rectangle(_boxLeft, 0, Math.Max(0, Math.Min(_boxWidth, l_reste)), l_hauteur)
@@ -163,9 +170,8 @@ Namespace VoluSoft.Controls
 
     ''' <summary>A label and a date picker; DateTime.MinValue shows as an empty box.</summary>
     Public Class VSDateTimeBox
-        Inherits UserControl
+        Inherits VSControleEtiquete
 
-        Private ReadOnly _label As New Label With {.AutoSize = True, .Location = New Point(0, 3)}
         Private ReadOnly _picker As New DateTimePicker
         Private _vide As Boolean
 
@@ -177,25 +183,6 @@ Namespace VoluSoft.Controls
         Public Property CalShowWeekNumbers As Boolean
         Public Property Creneau As Short
         Public Property TimeBtnVisible As Boolean
-
-        Public Property LabelText As String
-            Get
-                Return _label.Text
-            End Get
-            Set(value As String)
-                _label.Text = value
-                PerformLayout()
-            End Set
-        End Property
-
-        Public Property LabelFont As Font
-            Get
-                Return _label.Font
-            End Get
-            Set(value As Font)
-                _label.Font = value
-            End Set
-        End Property
 
         Public Property [ReadOnly] As Boolean
             Get
