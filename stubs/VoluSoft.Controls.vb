@@ -91,10 +91,7 @@ Namespace VoluSoft.Controls
             End Set
         End Property
 
-        Public Property Value As Decimal
-            Get
-                Return CDec(Val(_box.Text))
-            End Get
+        Public WriteOnly Property Value As Decimal
             Set(value As Decimal)
                 _box.Text = value.ToString
             End Set
