@@ -170,11 +170,9 @@ Namespace VoluSoft.Controls
         Inherits VSControleEtiquete
 
         Private ReadOnly _picker As New DateTimePicker
-        Private _vide As Boolean
 
         Public Sub New()
             Controls.AddRange(New Control() {_label, _picker})
-            AddHandler _picker.ValueChanged, Sub(s, e) _vide = False
         End Sub
 
         Public Property CalShowWeekNumbers As Boolean
@@ -192,7 +190,7 @@ Namespace VoluSoft.Controls
 
         Public Property BoxDate As Date
             Get
-                Return If(_vide, Date.MinValue, _picker.Value)
+                Return If(_picker.Format = DateTimePickerFormat.Custom, Date.MinValue, _picker.Value)
             End Get
             Set(value As Date)
                 If value = Date.MinValue Then
@@ -202,7 +200,6 @@ Namespace VoluSoft.Controls
                     _picker.Format = DateTimePickerFormat.Short
                     _picker.Value = value
                 End If
-                _vide = (value = Date.MinValue)
             End Set
         End Property
 
