@@ -233,6 +233,7 @@ Public Class frmConfigPlugin_Jalrimex01
             End If
         End If
 
+        l_oFolderBD.Dispose()
         l_oFolderBD = Nothing
 
     End Sub
