@@ -23,8 +23,8 @@ Partial Class frmConfigPlugin_Jalrimex01
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmConfigPlugin_Jalrimex01))
-        Me.Button2 = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btn_Annuler = New System.Windows.Forms.Button()
+        Me.btn_OK = New System.Windows.Forms.Button()
         Me.lbl_Description = New System.Windows.Forms.Label()
         Me.txt_Repertoire = New VoluSoft.Controls.VSTextBox()
         Me.btn_Test_Fichier = New System.Windows.Forms.Button()
@@ -37,25 +37,25 @@ Partial Class frmConfigPlugin_Jalrimex01
         Me.txt_dteDernierTraitement = New VoluSoft.Controls.VSDateTimeBox()
         Me.SuspendLayout()
         '
-        'Button2
+        'btn_Annuler
         '
-        Me.Button2.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button2.Location = New System.Drawing.Point(513, 326)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(87, 23)
-        Me.Button2.TabIndex = 9
-        Me.Button2.Text = "Annuler"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.btn_Annuler.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btn_Annuler.Location = New System.Drawing.Point(513, 326)
+        Me.btn_Annuler.Name = "btn_Annuler"
+        Me.btn_Annuler.Size = New System.Drawing.Size(87, 23)
+        Me.btn_Annuler.TabIndex = 9
+        Me.btn_Annuler.Text = "Annuler"
+        Me.btn_Annuler.UseVisualStyleBackColor = True
         '
-        'Button1
+        'btn_OK
         '
-        Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button1.Location = New System.Drawing.Point(399, 326)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(92, 23)
-        Me.Button1.TabIndex = 8
-        Me.Button1.Text = "OK"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btn_OK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btn_OK.Location = New System.Drawing.Point(399, 326)
+        Me.btn_OK.Name = "btn_OK"
+        Me.btn_OK.Size = New System.Drawing.Size(92, 23)
+        Me.btn_OK.TabIndex = 8
+        Me.btn_OK.Text = "OK"
+        Me.btn_OK.UseVisualStyleBackColor = True
         '
         'lbl_Description
         '
@@ -211,8 +211,8 @@ Partial Class frmConfigPlugin_Jalrimex01
         Me.Controls.Add(Me.btn_Test_Fichier)
         Me.Controls.Add(Me.txt_Repertoire)
         Me.Controls.Add(Me.lbl_Description)
-        Me.Controls.Add(Me.Button2)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btn_Annuler)
+        Me.Controls.Add(Me.btn_OK)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.KeyPreview = True
         Me.MaximizeBox = False
@@ -225,8 +225,8 @@ Partial Class frmConfigPlugin_Jalrimex01
 
     End Sub
 
-    Friend WithEvents Button2 As System.Windows.Forms.Button
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btn_Annuler As System.Windows.Forms.Button
+    Friend WithEvents btn_OK As System.Windows.Forms.Button
     Friend WithEvents lbl_Description As System.Windows.Forms.Label
     Friend WithEvents txt_Repertoire As VoluSoft.Controls.VSTextBox
     Friend WithEvents btn_Test_Fichier As System.Windows.Forms.Button

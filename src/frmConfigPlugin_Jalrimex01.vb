@@ -244,7 +244,7 @@ Public Class frmConfigPlugin_Jalrimex01
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btn_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_OK.Click
 
         If Formulaire_Saisie_Enregistrer() Then
             ' DialogResult is set before Close so that Afficher returns OK. When validation fails,
@@ -255,7 +255,7 @@ Public Class frmConfigPlugin_Jalrimex01
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub btn_Annuler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Annuler.Click
 
         ' Configuration is only replaced on a successful OK. After Cancel, it still holds the
         ' string given to Configurer.

@@ -126,7 +126,7 @@ Public Class TestsDialogue
 
     <Fact>
     Public Sub Enregistrer_rend_la_configuration()
-        Assert.Equal(DialogResult.OK, Afficher(_xml, Sub() _form.txt_Prefixe.BoxText = " A:b* ", Sub() _form.txt_Extension.BoxText = ".x<l ", Sub() _form.Button1.PerformClick()))
+        Assert.Equal(DialogResult.OK, Afficher(_xml, Sub() _form.txt_Prefixe.BoxText = " A:b* ", Sub() _form.txt_Extension.BoxText = ".x<l ", Sub() _form.btn_OK.PerformClick()))
         Assert.Empty(_messages)
         Assert.Equal({"A_b_", ".x_l"}, {_form.txt_Prefixe.BoxText, _form.txt_Extension.BoxText})
         Dim l_config As New claXMLConfigPlugin_Jalrimex01
@@ -139,14 +139,14 @@ Public Class TestsDialogue
     <InlineData("", "PX_", "Le répertoire n'est pas renseigné.  Veuillez choisir un chemin valide.")>
     <InlineData(Nothing, " ", "Le préfixe du nom du fichier n'est pas renseigné.")>
     Public Sub Enregistrer_refuse_et_reste_ouvert(ByVal p_repertoire As String, ByVal p_prefixe As String, ByVal p_message As String)
-        Assert.Equal(DialogResult.Abort, Afficher(_xml, Sub() _form.txt_Repertoire.BoxText = If(p_repertoire, _partage), Sub() _form.txt_Prefixe.BoxText = p_prefixe, Sub() _form.Button1.PerformClick()))
+        Assert.Equal(DialogResult.Abort, Afficher(_xml, Sub() _form.txt_Repertoire.BoxText = If(p_repertoire, _partage), Sub() _form.txt_Prefixe.BoxText = p_prefixe, Sub() _form.btn_OK.PerformClick()))
         Assert.Equal({p_message}, _messages)
         Assert.Equal(_xml, _hote.Configuration)
     End Sub
 
     <Fact>
     Public Sub Annuler_garde_la_configuration_donnee()
-        Assert.Equal(DialogResult.Cancel, Afficher(_xml, Sub() _form.txt_Prefixe.BoxText = "AUTRE_", Sub() _form.Button2.PerformClick()))
+        Assert.Equal(DialogResult.Cancel, Afficher(_xml, Sub() _form.txt_Prefixe.BoxText = "AUTRE_", Sub() _form.btn_Annuler.PerformClick()))
         Assert.Equal(_xml, _hote.Configuration)
     End Sub
 
