@@ -29,7 +29,7 @@ Partial Class frmConfigPlugin_Jalrimex01
         Me.txt_Repertoire = New VoluSoft.Controls.VSTextBox()
         Me.btn_Test_Fichier = New System.Windows.Forms.Button()
         Me.lbl_Repertoire = New System.Windows.Forms.Label()
-        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lbl_Horizon = New System.Windows.Forms.Label()
         Me.txt_Prefixe = New VoluSoft.Controls.VSTextBox()
         Me.txt_Extension = New VoluSoft.Controls.VSTextBox()
         Me.dat_FiltreDateDu = New VoluSoft.Controls.VSDateTimeBox()
@@ -106,14 +106,14 @@ Partial Class frmConfigPlugin_Jalrimex01
         Me.lbl_Repertoire.TabIndex = 1
         Me.lbl_Repertoire.Text = "Répertoire de sortie :"
         '
-        'Label1
+        'lbl_Horizon
         '
-        Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(16, 207)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(89, 13)
-        Me.Label1.TabIndex = 6
-        Me.Label1.Text = "Horizon d'export :"
+        Me.lbl_Horizon.AutoSize = True
+        Me.lbl_Horizon.Location = New System.Drawing.Point(16, 207)
+        Me.lbl_Horizon.Name = "lbl_Horizon"
+        Me.lbl_Horizon.Size = New System.Drawing.Size(89, 13)
+        Me.lbl_Horizon.TabIndex = 6
+        Me.lbl_Horizon.Text = "Horizon d'export :"
         '
         'txt_Prefixe
         '
@@ -206,7 +206,7 @@ Partial Class frmConfigPlugin_Jalrimex01
         Me.Controls.Add(Me.dat_FiltreDateDu)
         Me.Controls.Add(Me.txt_Extension)
         Me.Controls.Add(Me.txt_Prefixe)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lbl_Horizon)
         Me.Controls.Add(Me.lbl_Repertoire)
         Me.Controls.Add(Me.btn_Test_Fichier)
         Me.Controls.Add(Me.txt_Repertoire)
@@ -231,7 +231,7 @@ Partial Class frmConfigPlugin_Jalrimex01
     Friend WithEvents txt_Repertoire As VoluSoft.Controls.VSTextBox
     Friend WithEvents btn_Test_Fichier As System.Windows.Forms.Button
     Friend WithEvents lbl_Repertoire As System.Windows.Forms.Label
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lbl_Horizon As System.Windows.Forms.Label
     Friend WithEvents txt_Prefixe As VoluSoft.Controls.VSTextBox
     Friend WithEvents txt_Extension As VoluSoft.Controls.VSTextBox
     Friend WithEvents dat_FiltreDateDu As VoluSoft.Controls.VSDateTimeBox
