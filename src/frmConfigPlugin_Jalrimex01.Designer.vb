@@ -34,7 +34,7 @@ Partial Class frmConfigPlugin_Jalrimex01
         Me.txt_Extension = New VoluSoft.Controls.VSTextBox()
         Me.dat_FiltreDateDu = New VoluSoft.Controls.VSDateTimeBox()
         Me.txt_Compteur = New VoluSoft.Controls.VSTextBox()
-        Me.txt_dteDernierTraitement = New VoluSoft.Controls.VSDateTimeBox()
+        Me.dat_DernierTraitement = New VoluSoft.Controls.VSDateTimeBox()
         Me.SuspendLayout()
         '
         'btn_Annuler
@@ -184,24 +184,24 @@ Partial Class frmConfigPlugin_Jalrimex01
         Me.txt_Compteur.ToolTipRButton = ""
         Me.txt_Compteur.ToolTipRButton2 = ""
         '
-        'txt_dteDernierTraitement
+        'dat_DernierTraitement
         '
-        Me.txt_dteDernierTraitement.CalShowWeekNumbers = True
-        Me.txt_dteDernierTraitement.Creneau = CType(30, Short)
-        Me.txt_dteDernierTraitement.LabelFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.txt_dteDernierTraitement.LabelText = "Date du dernier traitement :"
-        Me.txt_dteDernierTraitement.Location = New System.Drawing.Point(19, 294)
-        Me.txt_dteDernierTraitement.Name = "txt_dteDernierTraitement"
-        Me.txt_dteDernierTraitement.ReadOnly = True
-        Me.txt_dteDernierTraitement.Size = New System.Drawing.Size(334, 20)
-        Me.txt_dteDernierTraitement.TabIndex = 11
+        Me.dat_DernierTraitement.CalShowWeekNumbers = True
+        Me.dat_DernierTraitement.Creneau = CType(30, Short)
+        Me.dat_DernierTraitement.LabelFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dat_DernierTraitement.LabelText = "Date du dernier traitement :"
+        Me.dat_DernierTraitement.Location = New System.Drawing.Point(19, 294)
+        Me.dat_DernierTraitement.Name = "dat_DernierTraitement"
+        Me.dat_DernierTraitement.ReadOnly = True
+        Me.dat_DernierTraitement.Size = New System.Drawing.Size(334, 20)
+        Me.dat_DernierTraitement.TabIndex = 11
         '
         'frmConfigPlugin_Jalrimex01
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(617, 361)
-        Me.Controls.Add(Me.txt_dteDernierTraitement)
+        Me.Controls.Add(Me.dat_DernierTraitement)
         Me.Controls.Add(Me.txt_Compteur)
         Me.Controls.Add(Me.dat_FiltreDateDu)
         Me.Controls.Add(Me.txt_Extension)
@@ -236,6 +236,6 @@ Partial Class frmConfigPlugin_Jalrimex01
     Friend WithEvents txt_Extension As VoluSoft.Controls.VSTextBox
     Friend WithEvents dat_FiltreDateDu As VoluSoft.Controls.VSDateTimeBox
     Friend WithEvents txt_Compteur As VoluSoft.Controls.VSTextBox
-    Friend WithEvents txt_dteDernierTraitement As VoluSoft.Controls.VSDateTimeBox
+    Friend WithEvents dat_DernierTraitement As VoluSoft.Controls.VSDateTimeBox
 
 End Class

@@ -80,7 +80,7 @@ Public Class frmConfigPlugin_Jalrimex01
         dat_FiltreDateDu.BoxDate = _oXML_Origine.Date_Debut
 
         txt_Compteur.Value = _oXML_Origine.Compteur
-        txt_dteDernierTraitement.BoxDate = _oXML_Origine.Date_Dernier_Traitement
+        dat_DernierTraitement.BoxDate = _oXML_Origine.Date_Dernier_Traitement
     End Sub
 
     ''' <summary>

@@ -64,7 +64,7 @@ Public Class TestsDialogue
         Assert.Equal("Configuration du Plugin : Jalrimex 01", _form.Text)
         Assert.Equal(New claPlugin_Jalrimex01().Description, _form.lbl_Description.Text)
         Assert.Equal({_partage, "PX_", ".txt", "42"}, {_form.txt_Repertoire.BoxText, _form.txt_Prefixe.BoxText, _form.txt_Extension.BoxText, _form.txt_Compteur.BoxText})
-        Assert.Equal({#3/4/2020#, #5/6/2021 7:08:00 AM#}, {_form.dat_FiltreDateDu.BoxDate, _form.txt_dteDernierTraitement.BoxDate})
+        Assert.Equal({#3/4/2020#, #5/6/2021 7:08:00 AM#}, {_form.dat_FiltreDateDu.BoxDate, _form.dat_DernierTraitement.BoxDate})
     End Sub
 
     <Fact>
@@ -72,7 +72,7 @@ Public Class TestsDialogue
         Afficher("")
         Dim l_defaut As New claXMLConfigPlugin_Jalrimex01
         Assert.Equal({l_defaut.Repertoire_Sortie, l_defaut.Prefixe_Fichier, l_defaut.Extension_Fichier, "1"}, {_form.txt_Repertoire.BoxText, _form.txt_Prefixe.BoxText, _form.txt_Extension.BoxText, _form.txt_Compteur.BoxText})
-        Assert.Equal({l_defaut.Date_Debut, Date.MinValue}, {_form.dat_FiltreDateDu.BoxDate, _form.txt_dteDernierTraitement.BoxDate})
+        Assert.Equal({l_defaut.Date_Debut, Date.MinValue}, {_form.dat_FiltreDateDu.BoxDate, _form.dat_DernierTraitement.BoxDate})
     End Sub
 
     <Fact>
