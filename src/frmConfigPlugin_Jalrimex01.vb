@@ -212,7 +212,6 @@ Public Class frmConfigPlugin_Jalrimex01
             Shell("explorer """ & txt_Repertoire.BoxText & """", AppWinStyle.NormalFocus, False)
         Else
             MessageBox.Show(Me, "Le répertoire n'existe pas", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Exit Sub
         End If
 
     End Sub
